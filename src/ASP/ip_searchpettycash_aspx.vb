@@ -14,6 +14,7 @@ Namespace ASP
     <CompilerGlobalScope()>
     Public Class ip_searchpettycash_aspx
         Inherits Global.IP_SearchPettyCash
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' Shared across all instances. The first constructed page loads the string resource and
@@ -283,10 +284,10 @@ Namespace ASP
             Dim container As IDataItemContainer
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
             container = DirectCast(literal.BindingContainer, IDataItemContainer)
-            ' DataItemIndex counts across the whole bound source, not just the visible page.
             ' Numbering is 1-based and continues across pages. For example, with ten rows per
-            ' page, the first row of page two shows 11.
-            literal.SetDataBoundString(0, Convert.ToString(container.DataItemIndex + 1, CultureInfo.CurrentCulture))
+            ' page, the first row of page two shows 11. Mono's GridView counts DataItemIndex within
+            ' the page only, so the row's place on the page is added to the rows of earlier pages.
+            literal.SetDataBoundString(0, Convert.ToString(grdPatients.PageIndex * grdPatients.PageSize + container.DisplayIndex + 1, CultureInfo.CurrentCulture))
         End Sub
 
         <DebuggerNonUserCode()>
@@ -460,6 +461,7 @@ Namespace ASP
             ' Only the columns declared below are shown. Other fields in the data source are
             ' ignored unless a column is added for them.
             grid.AutoGenerateColumns = False
+            grid.AllowPaging = True
             grid.GridLines = GridLines.None
             grid.Width = New Unit(100.0R, UnitType.Percentage)
             __BuildControl__control8(grid.RowStyle)
@@ -477,7 +479,7 @@ Namespace ASP
             Dim div As New HtmlGenericControl("div")
             SearchListDiv = div
             div.ID = "SearchListDiv"
-            CType(div, IAttributeAccessor).SetAttribute("style", "height: auto;  margin-top:2px; height:85%;")
+            CType(div, IAttributeAccessor).SetAttribute("style", "margin-top:2px; height:85%;")
             Dim grid As GridView
             Dim parser As IParserAccessor = div
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))

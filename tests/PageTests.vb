@@ -4,8 +4,9 @@ Imports Npgsql
 
 ''' <summary>
 ''' Puts in the petty cash rows that the page tests search for, and removes them afterwards:
-''' twelve of hospital HO1 (the sign-in stand-in's code) on 01/03/2026, Receipt for odd numbers,
-''' 777703 cancelled, and one of hospital HO2 that the page must never list.
+''' 777701 to 777711 of hospital HO1 (the sign-in stand-in's code) on 01/03/2026, Receipt for odd
+''' numbers, 777703 cancelled; 777712, a Payment of HO1 on 02/03/2026; and 777700, a Receipt of
+''' hospital HO2 on 01/03/2026 that the page must never list.
 ''' </summary>
 Public Class PettyCashRows
     Implements IDisposable
@@ -13,13 +14,13 @@ Public Class PettyCashRows
     Public Sub New()
         Dispose() ' rows left by a run that stopped midway
         Execute("INSERT INTO IPPETTYCASH (ITC_MHCODE, PC_NO, PCD_DATE, PCC_TYPE, PCC_DESC, PCN_AMOUNT, PCC_SLNO, PCCANCEL) " &
-                "SELECT CASE WHEN n = 99 THEN 'HO2' ELSE 'HO1' END, (777700 + n)::text, @day + interval '10 hours', " &
-                "CASE WHEN n % 2 = 1 THEN 'R' ELSE 'P' END, 'Test row ' || n, n * 10, n::text, CASE WHEN n = 3 THEN 1 ELSE 0 END " &
-                "FROM (SELECT generate_series(1, 12) AS n UNION ALL SELECT 99) AS rows")
+                "SELECT CASE WHEN n = 0 THEN 'HO2' ELSE 'HO1' END, (777700 + n)::text, @day + interval '10 hours' + (n / 12) * interval '1 day', " &
+                "CASE WHEN n % 2 = 0 AND n > 0 THEN 'P' ELSE 'R' END, 'Test row ' || n, n * 10, n::text, CASE WHEN n = 3 THEN 1 ELSE 0 END " &
+                "FROM generate_series(0, 12) AS n")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Execute("DELETE FROM IPPETTYCASH WHERE PCD_DATE >= @day AND PCD_DATE < @day + interval '1 day' AND PC_NO LIKE '7777%'")
+        Execute("DELETE FROM IPPETTYCASH WHERE PCD_DATE >= @day AND PCD_DATE < @day + interval '2 days' AND PC_NO LIKE '7777%'")
     End Sub
 
     Private Shared Sub Execute(ByVal sql As String)
@@ -86,12 +87,12 @@ Public Class PageTests
 
     <Fact>
     Public Sub SearchListsMatchingRowsOfTheSessionsHospitalOnly()
-        Dim page As String = Search(Open(), "7777", "01/03/2026", "1")
-        Assert.Equal({"777701", "777703", "777705", "777707", "777709", "777711"}, Listed(page))
+        Dim page As String = Search(Open(), "77770", "01/03/2026", "1")
+        Assert.Equal({"777701", "777703", "777705", "777707", "777709"}, Listed(page))
         Assert.Matches("<thead>\s*<tr[^>]*>\s*<th[^>]*>Sl#</th><th[^>]*>Petty Cash #</th><th[^>]*>Date</th><th[^>]*>Type</th><th[^>]*>Description</th><th[^>]*>Amount</th><th[^>]*>Cancel</th>", page)
         Assert.Matches(">777703</td><td[^>]*>[^<]*2026 10:00:00</td><td[^>]*>R</td><td[^>]*>Test row 3</td><td[^>]*>30.00</td><td[^>]*>\s*<input id=""pccslno"" type=""hidden"" data-pccslno='3'[^>]*>\s*<span[^>]*><input [^>]*checked=""checked""", page)
         Assert.Equal(1, Regex.Matches(page, "checked=""checked""").Count)
-        Assert.Equal({"777704"}, Listed(Search(page, "777704", "", "2")))
+        Assert.Equal({"777712"}, Listed(Search(page, "7777", "02/03/2026", "2")))
     End Sub
 
     <Fact>
@@ -126,7 +127,7 @@ Public Class PageTests
         Dim page As String = Search(Open(), "7777", "01/03/2026", "0")
         Assert.Equal(10, Listed(page).Length)
         page = PostBack(page, "7777", "01/03/2026", "0", "__EVENTTARGET", "grdPatients", "__EVENTARGUMENT", "Page$2")
-        Assert.Equal({"777711", "777712"}, Listed(page))
+        Assert.Equal({"777711"}, Listed(page))
         Assert.Matches("<td[^>]*>\s*11\s*</td><td[^>]*>777711</td>", page)
     End Sub
 

@@ -376,9 +376,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBind__control24(ByVal sender As Object, ByVal e As EventArgs)
-            Dim container As IDataItemContainer
             Dim literal As DataBoundLiteralControl = DirectCast(sender, DataBoundLiteralControl)
-            container = DirectCast(literal.BindingContainer, IDataItemContainer)
             ' Eval reads the current row through the page's data-binding context, so this only
             ' works during DataBind of the grid. Convert.ToString turns DBNull into an empty
             ' string, leaving the attribute empty.
@@ -399,9 +397,7 @@ Namespace ASP
         End Function
 
         Public Sub __DataBinding__control25(ByVal sender As Object, ByVal e As EventArgs)
-            Dim container As IDataItemContainer
             Dim check As CheckBox = DirectCast(sender, CheckBox)
-            container = DirectCast(check.BindingContainer, IDataItemContainer)
             ' CBool throws on DBNull or on text it cannot convert. The PCCANCEL column must
             ' therefore hold a Boolean or numeric value for every row.
             check.Checked = CBool(Me.Eval("PCCANCEL"))

@@ -36,7 +36,7 @@ Public Class PettyCashRows
 End Class
 
 ''' <summary>
-''' The page's jobs, driven over HTTP against the running site (start.sh) with plain postbacks.
+''' What a user does on the page, driven over HTTP against the running site (start.sh) with plain postbacks.
 ''' </summary>
 Public Class PageTests
     Implements IClassFixture(Of PettyCashRows)
